@@ -335,6 +335,7 @@ Partial Public Class Form1
         ' Type codes are the list index plus 1, so Soft is 1. Soft (1) and Ext. Digital(Up) (2)
         ' skip the level check.
         smpl_setting.TriggerType = TriggerTypeSel.SelectedIndex + 1
+        smpl_setting.TriggerCh = TriggerCh.SelectedIndex
         If (smpl_setting.TriggerType >= 3) Then
             If (IsNumeric(TriggerLevel.Text) = True) Then
                 ' The text is compared as a number, which is reliable only because IsNumeric
