@@ -40,6 +40,13 @@ Friend Class Driver
         Return file
     End Function
 
+    ''' <summary>Starts sampling into a new file, waits for it to end and returns the file's lines.</summary>
+    Friend Function Record() As String()
+        Dim file = Start()
+        WaitForEnd()
+        Return IO.File.ReadAllLines(file)
+    End Function
+
     ''' <summary>Pumps the message loop until done holds, for ten seconds at the most.</summary>
     Friend Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim limit = Now.AddSeconds(10)

@@ -42,16 +42,14 @@ Public Class JobTests
             d.OpenAndSet("Ext. Digital(Up)", 5, 2)
             d.Form.RangeSel2.SelectedItem = "±5V"
             d.Form.LimitLen.Text = "100"
-            Dim file = d.Start()
-            d.WaitForEnd()
-            Dim lines = IO.File.ReadAllLines(file)
+            Dim lines = d.Record()
             Assert.Equal(100, lines.Length)
             Assert.Equal("0,1024", lines(0))
             Assert.Equal("2048,1433", lines(50))
 
             ' A unit that is gone answers the start with its code: the message shows and the file is closed.
             USBADSMS.Tusbadsms_Device_Close(0)
-            file = d.Start()
+            Dim file = d.Start()
             Assert.Equal({"このデバイスはオープンされていません"}, d.Messages)
             Assert.True(d.Form.StartBtn.Enabled)
             IO.File.Open(file, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
@@ -137,14 +135,10 @@ Public Class JobTests
             d.OpenAndSet("Edge(Up)", 1, 4)
             d.Form.TriggerCh.SelectedItem = "4"
             d.Form.LimitLen.Text = "20"
-            Dim file = d.Start()
-            d.WaitForEnd()
-            Assert.Equal("1024,2048", IO.File.ReadAllLines(file)(0))
+            Assert.Equal("1024,2048", d.Record()(0))
 
             d.Form.PreTriggerLen.Text = "10"
-            file = d.Start()
-            d.WaitForEnd()
-            Assert.Equal("1024,2048", IO.File.ReadAllLines(file)(10))
+            Assert.Equal("1024,2048", d.Record()(10))
         End Using
     End Sub
 
@@ -175,10 +169,9 @@ Public Class JobTests
             d.OpenAndSet("Ext. Digital(Up)", 1, 3)
             d.Form.ClockInterval.Text = "10"
             d.Form.LimitLen.Text = "2000"
-            Dim file = d.Start()
-            d.WaitForEnd()
+            Dim lines = d.Record()
             Assert.Equal("サンプリング終了" & vbCrLf & "データ数 = 2000", d.Form.StatusView.Text)
-            Assert.Equal(2000, IO.File.ReadAllLines(file).Length)
+            Assert.Equal(2000, lines.Length)
         End Using
     End Sub
 
