@@ -38,6 +38,12 @@ static int64_t now_us(void)
     return ts.tv_sec * 1000000LL + ts.tv_nsec / 1000;
 }
 
+/* The samples the clock has taken since the start. */
+static int64_t taken(void)
+{
+    return (now_us() - start_us) / period_us;
+}
+
 /* Sample n of channel ch through range code range, as ADSMS_ETC.RawToVolt reads it back. */
 static int sample(int64_t n, int ch, int range)
 {
@@ -65,10 +71,10 @@ static int trigger_range(void)
 /* Brings the unit up to the present: checks the analog trigger and stores new samples. */
 static void update(void)
 {
-    int64_t taken = (now_us() - start_us) / period_us;
+    int64_t n = taken();
     if (status == 1 && set.TriggerType >= 4) {
         int range = trigger_range(), level = set.TriggerLevel;
-        for (; status == 1 && scanned < taken; scanned++) {
+        for (; status == 1 && scanned < n; scanned++) {
             int now = sample(scanned, set.TriggerCh, range);
             int before = scanned > 0 ? sample(scanned - 1, set.TriggerCh, range) : now;
             if ((set.TriggerType == 4 && before < level && now >= level) ||
@@ -79,7 +85,7 @@ static void update(void)
         }
     }
     if (status == 2 && !overflow) {
-        stored_end = taken;
+        stored_end = n;
         if (stored_end - read_pos > set.TotalLen) {
             overflow = 1;
             stored_end = read_pos + set.TotalLen;
@@ -148,7 +154,7 @@ short Tusbadsms_Sampling_Trigger(short id)
 {
     if (id != 0 || !opened) return 7;
     if (status != 1 || set.TriggerType != 1) return 8;
-    fire((now_us() - start_us) / period_us);
+    fire(taken());
     return 0;
 }
 
