@@ -173,9 +173,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        If (CloseBtn.Enabled = True) Then 'デバイスがオープン中なら
+        If (OpenBtn.Enabled = False) Then 'デバイスがオープン中なら
             If (StopBtn.Enabled = True) Then 'サンプリングが実行中なら
-                StopReq = True
+                SampleStop()
             End If
             USBADSMS.Tusbadsms_Device_Close(IdSel.SelectedIndex)
         End If
@@ -231,6 +231,11 @@ Partial Public Class Form1
                     ReDim Data(AccLeng * smpl_setting.ChLen)
 
                     ErrCode = USBADSMS.Tusbadsms_Memory_Read(IdSel.SelectedIndex, Data(0), ReadSize)
+                    If (ErrCode <> 0) Then 'エラーなら
+                        ADSMS_ETC.ErrDisp(ErrCode)
+                        SampleStop()
+                        Exit Sub
+                    End If
 
                     CopyData(Data, ReadSize)
                     TotalLeng = TotalLeng + ReadSize
@@ -243,6 +248,11 @@ Partial Public Class Form1
                     ReDim Data(AccLeng * smpl_setting.ChLen)
 
                     ErrCode = USBADSMS.Tusbadsms_Memory_Read(IdSel.SelectedIndex, Data(0), ReadSize)
+                    If (ErrCode <> 0) Then 'エラーなら
+                        ADSMS_ETC.ErrDisp(ErrCode)
+                        SampleStop()
+                        Exit Sub
+                    End If
 
                     CopyData(Data, ReadSize)
                     TotalLeng = TotalLeng + ReadSize

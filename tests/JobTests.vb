@@ -182,6 +182,18 @@ Public Class JobTests
             Assert.Equal(0, USBADSMS.Tusbadsms_Device_Open(0))
             USBADSMS.Tusbadsms_Device_Close(0)
         End Using
+        ' Closed while sampling, the unit is stopped and closed and what was read is saved.
+        Using d As New Driver()
+            d.OpenAndSet("Ext. Digital(Up)", 1)
+            d.Form.LimitLen.Text = "0"
+            Dim file = d.Start()
+            d.WaitForStatus("サンプリング中です")
+            Dim read = CInt(d.Form.StatusView.Text.Split("="c)(1))
+            d.Form.Close()
+            Assert.Equal(read, IO.File.ReadAllLines(file).Length)
+            Assert.Equal(0, USBADSMS.Tusbadsms_Device_Open(0))
+            USBADSMS.Tusbadsms_Device_Close(0)
+        End Using
     End Sub
 
     <Fact> Sub Job12_RawToVoltByRangeCode()
