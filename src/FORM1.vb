@@ -183,7 +183,6 @@ Partial Public Class Form1
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim ErrCode As Integer '関数戻り値
-        Dim AccLeng As Long 'アキュムレート数
         Dim ReadSize As Long 'データ読み出し要求数
         Dim Status As Byte 'ステータス取得値
         Dim OverFlow As Byte 'オーバーフロー検出値
@@ -225,10 +224,9 @@ Partial Public Class Form1
                 If ((SaveLeng <> 0) And ((TotalLeng + ReadSize) >= SaveLeng)) Then
                     ReadSize = SaveLeng - TotalLeng
 
-                    AccLeng = ReadSize
-                    ' ReDim takes an upper bound, so Data gets AccLeng*ChLen+1 elements, one more
+                    ' ReDim takes an upper bound, so Data gets ReadSize*ChLen+1 elements, one more
                     ' than the read fills.
-                    ReDim Data(AccLeng * smpl_setting.ChLen)
+                    ReDim Data(ReadSize * smpl_setting.ChLen)
 
                     ErrCode = USBADSMS.Tusbadsms_Memory_Read(IdSel.SelectedIndex, Data(0), ReadSize)
                     If (ErrCode <> 0) Then 'エラーなら
@@ -244,8 +242,7 @@ Partial Public Class Form1
 
                     StatusView.Text = "サンプリング終了" & vbCrLf & "データ数 = " & TotalLeng
                 Else
-                    AccLeng = ReadSize
-                    ReDim Data(AccLeng * smpl_setting.ChLen)
+                    ReDim Data(ReadSize * smpl_setting.ChLen)
 
                     ErrCode = USBADSMS.Tusbadsms_Memory_Read(IdSel.SelectedIndex, Data(0), ReadSize)
                     If (ErrCode <> 0) Then 'エラーなら
