@@ -1,7 +1,7 @@
-''' <summary>One test a job of shared/jobs.md, each through Form1 and the device stand-in.</summary>
+''' <summary>One test a job of the program: the form's through Form1 and the device stand-in, RawToVolt directly.</summary>
 Public Class JobTests
 
-    <Fact> Sub Job1_StartsWithOnlyIdAndOpenUsable()
+    <Fact> Sub StartsWithOnlyIdAndOpenUsable()
         Using d As New Driver()
             Assert.Equal("デバイスがオープンされていません", d.Form.StatusView.Text)
             Assert.True(d.Form.OpenBtn.Enabled And d.Form.IdSel.Enabled)
@@ -9,7 +9,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job2_OpensTheUnitByIdOrShowsTheDriversMessage()
+    <Fact> Sub OpensTheUnitByIdOrShowsTheDriversMessage()
         Using d As New Driver()
             d.Form.IdSel.SelectedIndex = 1
             d.Form.OpenBtn.PerformClick()
@@ -25,7 +25,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job3_CloseGoesBackToTheStartState()
+    <Fact> Sub CloseGoesBackToTheStartState()
         Using d As New Driver()
             d.Form.OpenBtn.PerformClick()
             d.Form.CloseBtn.PerformClick()
@@ -37,7 +37,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job4_StartHandsTheChannelsAndRangesToTheUnit()
+    <Fact> Sub StartHandsTheChannelsAndRangesToTheUnit()
         Using d As New Driver()
             d.OpenAndSet("Ext. Digital(Up)", 5, 2)
             d.Form.RangeSel2.SelectedItem = "±5V"
@@ -56,7 +56,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job5_InputMistakesAreCaughtBeforeTheFileDialog()
+    <Fact> Sub InputMistakesAreCaughtBeforeTheFileDialog()
         Using d As New Driver()
             d.Form.OpenBtn.PerformClick()
             d.Form.StartBtn.PerformClick()
@@ -85,7 +85,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job6_StatusFollowsTheUnitEvery100ms()
+    <Fact> Sub StatusFollowsTheUnitEvery100ms()
         Using d As New Driver()
             d.OpenAndSet("Soft", 1)
             d.Start()
@@ -99,7 +99,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job6_OverflowSavesWhatWasRead()
+    <Fact> Sub OverflowSavesWhatWasRead()
         Using d As New Driver()
             d.OpenAndSet("Ext. Digital(Up)", 1)
             d.Form.ClockInterval.Text = "10"
@@ -115,7 +115,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job7_SoftTriggerStartsTheSampling()
+    <Fact> Sub SoftTriggerStartsTheSampling()
         Using d As New Driver()
             d.OpenAndSet("Soft", 1)
             d.Start()
@@ -130,7 +130,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job8_EdgeTriggerWatchesTheChosenChannel()
+    <Fact> Sub EdgeTriggerWatchesTheChosenChannel()
         Using d As New Driver()
             d.OpenAndSet("Edge(Up)", 1, 4)
             d.Form.TriggerCh.SelectedItem = "4"
@@ -142,7 +142,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job9_StopWritesOneLinePerSampleInChannelOrder()
+    <Fact> Sub StopWritesOneLinePerSampleInChannelOrder()
         Using d As New Driver()
             d.OpenAndSet("Soft", 3, 1)
             d.Form.ClockInterval.Text = "100"
@@ -164,7 +164,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job10_SaveLimitStopsAfterExactlyThatMany()
+    <Fact> Sub SaveLimitStopsAfterExactlyThatMany()
         Using d As New Driver()
             d.OpenAndSet("Ext. Digital(Up)", 1, 3)
             d.Form.ClockInterval.Text = "10"
@@ -175,7 +175,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job11_ClosingTheWindowClosesTheUnit()
+    <Fact> Sub ClosingTheWindowClosesTheUnit()
         Using d As New Driver()
             d.Form.OpenBtn.PerformClick()
             d.Form.Close()
@@ -196,7 +196,7 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Sub Job12_RawToVoltByRangeCode()
+    <Fact> Sub RawToVoltByRangeCode()
         Assert.Equal(0.0F, ADSMS_ETC.RawToVolt(2048, 0))
         Assert.Equal(-5.0F, ADSMS_ETC.RawToVolt(0, 1))
         Assert.Equal(5.0F, ADSMS_ETC.RawToVolt(2048, 7))
